@@ -53,7 +53,7 @@ Public Class ProgramRun
 
     Public Sub Dispose() Implements IDisposable.Dispose
         For Each theProcess As Process In processes
-            If Not theProcess.HasExited Then Process.GetProcessById(theProcess.Id).Kill()
+            If Not theProcess.HasExited Then theProcess.Kill()
             theProcess.WaitForExit()
         Next
         Directory.Delete(Folder, True)
