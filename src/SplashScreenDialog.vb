@@ -35,8 +35,8 @@ Public NotInheritable Class SplashScreenDialog
                 Me.Invoke(d, New Object() {text})
             Else
                 Me.LabelStatus.Text = text
+                Me.LabelStatus.Refresh()
             End If
-            Me.LabelStatus.Refresh()
         Catch ex As Exception
             ' Errors are shown to the user and never thrown to the caller.
             MsgBox("Setting Splash Screen text value operation failed:" & ControlChars.CrLf & _

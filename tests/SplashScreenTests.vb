@@ -12,6 +12,18 @@ Public Class SplashScreenTests
                 Assert.Equal("Customer Shareware", theSplash.Controls.Find("LabelBeta", True)(0).Text)
                 theSplash.SetText("Backup...")
                 Assert.Equal("Backup...", theSplash.Controls.Find("LabelStatus", True)(0).Text)
+                ' From a loading thread, the label is changed and repainted on the splash's own thread alone.
+                Dim theStatus As Control = theSplash.Controls.Find("LabelStatus", True)(0)
+                Dim theThreads As New List(Of Threading.Thread)
+                AddHandler theStatus.Invalidated, Sub() theThreads.Add(Threading.Thread.CurrentThread)
+                Dim theLoader As New Threading.Thread(Sub() theSplash.SetText("Log...")) With {.IsBackground = True}
+                theLoader.Start()
+                While theLoader.IsAlive
+                    Application.DoEvents()
+                End While
+                Assert.Equal("Log...", theStatus.Text)
+                Assert.NotEmpty(theThreads)
+                Assert.DoesNotContain(theLoader, theThreads)
             End Using
         End Using
     End Sub
