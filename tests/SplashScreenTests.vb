@@ -10,10 +10,10 @@ Public Class SplashScreenTests
             Using theSplash As New SplashScreenDialog()
                 theSplash.Show()
                 Assert.Equal("Customer Shareware", theSplash.Controls.Find("LabelBeta", True)(0).Text)
-                theSplash.SetText("Backup...")
-                Assert.Equal("Backup...", theSplash.Controls.Find("LabelStatus", True)(0).Text)
-                ' From a loading thread, the label is changed and repainted on the splash's own thread alone.
                 Dim theStatus As Control = theSplash.Controls.Find("LabelStatus", True)(0)
+                theSplash.SetText("Backup...")
+                Assert.Equal("Backup...", theStatus.Text)
+                ' From a loading thread, the label is changed and repainted on the splash's own thread alone.
                 Dim theThreads As New List(Of Threading.Thread)
                 AddHandler theStatus.Invalidated, Sub() theThreads.Add(Threading.Thread.CurrentThread)
                 Dim theLoader As New Threading.Thread(Sub() theSplash.SetText("Log...")) With {.IsBackground = True}
