@@ -71,7 +71,7 @@ Public NotInheritable Class SplashScreenDialog
                 Version.Text &= " " & LicenceKeyManagement.cBETA & LicenceKeyManagement.BetaEdition
             End If
             Copyright.Text = My.Application.Info.Copyright
-            LabelBeta.Text = PreferencesMgnt.GetPreferences("Label" & CStr(1), Nothing, "Licence") & " " & PreferencesMgnt.GetPreferences("Label" & CStr(2), Nothing, "Licence")
+            LabelBeta.Text = PreferencesMgnt.GetPreferences("Label1", Nothing, "Licence") & " " & PreferencesMgnt.GetPreferences("Label2", Nothing, "Licence")
         Catch ex As Exception
             MsgBox("Loading Splash Screen operation failed:" & ControlChars.CrLf & _
                                             "Source: " & ex.Source & ControlChars.CrLf & _
